@@ -111,6 +111,7 @@ Partial Class frmmain
         '
         'grdDiagrama
         '
+        Me.grdDiagrama.AllowUserToAddRows = False
         Me.grdDiagrama.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.grdDiagrama.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.xi, Me.Ve, Me.mi})
         Me.grdDiagrama.Location = New System.Drawing.Point(12, 311)

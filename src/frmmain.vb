@@ -53,13 +53,17 @@ Public Class frmmain
 
         For i = 1 To nofloads
             ' Moment equilibrium about each support: a load P at x gives Ay a share of P(L-x)/L
-            ' and By a share of Px/L. Example: L=10, P=20, x=4 gives Ay=12, By=8. Each partial sum
-            ' is rounded, so rounding builds up over many loads.
-            Ay = Math.Round(Ay + P(i) * (L - x(i)) / L, 2)
-            By = Math.Round(By + P(i) * x(i) / L, 2)
+            ' and By a share of Px/L. Example: L=10, P=20, x=4 gives Ay=12, By=8. The sums are
+            ' rounded once, after the loop.
+            Ay = Ay + P(i) * (L - x(i)) / L
+            By = By + P(i) * x(i) / L
         Next i
+        Ay = Math.Round(Ay, 2)
+        By = Math.Round(By, 2)
         lblAy.Text = Ay & " (kN)"
         lblBy.Text = By & " (kN)"
+        ' Mono stacks the label behind the beam picture that it sits on; raise it so it shows.
+        lblBy.BringToFront()
 
         V(0) = Ay
         M(0) = 0
