@@ -121,8 +121,9 @@ Namespace AxMSChart20Lib
             ' Both scales span the data, and y also spans 0 so that the base line shows.
             Dim xs = Enumerable.Range(0, RowCount).Select(Function(r) DataGrid.Values(r, 0)).ToArray()
             Dim ys = Enumerable.Range(0, RowCount).Select(Function(r) DataGrid.Values(r, 1)).ToArray()
-            Dim xMin = xs.Min(), xMax = Math.Max(xs.Max(), xMin + 1)
+            Dim xMin = xs.Min(), xMax = xs.Max()
             Dim yMin = Math.Min(ys.Min(), 0), yMax = Math.Max(ys.Max(), 0)
+            If xMax = xMin Then xMax = xMin + 1
             If yMax = yMin Then yMax = yMin + 1
             Dim toPoint = Function(px As Double, py As Double) New PointF(
                 CSng(area.Left + (px - xMin) / (xMax - xMin) * area.Width),
