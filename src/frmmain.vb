@@ -7,13 +7,18 @@ Public Class frmmain
     Dim nofloads As Integer
     Dim i, j As Integer
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        L = Val(txtlength.Text)
+        ' Val reads only a point as the decimal mark, so the local one is turned into a point first.
+        Dim separator As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        L = Val(txtlength.Text.Replace(separator, "."))
         nofloads = Int(Val(txtnofloads.Text))
         Ay = 0
         By = 0
         ' Val gives 0 for blank or non-numeric text, so this also catches empty fields.
-        If L = 0 Or nofloads = 0 Then
+        If L <= 0 Or nofloads <= 0 Then
             MsgBox("Πρεπει να εισάγετε τα δεδομενα", MsgBoxStyle.Critical, "Προσοχή")
+            ' The diagrams would read the rejected count, so they wait for the next solve.
+            Button2.Visible = False
+            Button3.Visible = False
             Exit Sub
         End If
         If nofloads > 95 Then
@@ -23,8 +28,8 @@ Public Class frmmain
             ReDim V(5 + nofloads)
         End If
         For i = 1 To nofloads
-            P(i) = Val(InputBox("Φορτίο P" & i & " (kN)", "Εισαγωγή φορτίων επί της δοκού"))
-            x(i) = Val(InputBox("Απόσταση φορτίου P" & i & " από την αρχή (m)", "Εισαγωγή θέσεων φορτίων"))
+            P(i) = Val(InputBox("Φορτίο P" & i & " (kN)", "Εισαγωγή φορτίων επί της δοκού").Replace(separator, "."))
+            x(i) = Val(InputBox("Απόσταση φορτίου P" & i & " από την αρχή (m)", "Εισαγωγή θέσεων φορτίων").Replace(separator, "."))
             If x(i) < 0 Then
                 MsgBox("H απόσταση πρέπει να είναι θετικός αριθμός", MsgBoxStyle.Critical)
                 ' Lowering i makes Next ask again for the same load.

@@ -83,13 +83,23 @@ Public Class FormTests
         Assert.Equal("15 (kN)", Find("lblBy").Text)
         Assert.Equal("0/15/0 4/-5/60 7/-15/45 10/0/0", Table())
         Assert.True(Find("Button2").Visible And Find("Button3").Visible)
+        ' A Greek user types a decimal comma.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("el-GR")
+        Try
+            Solve("10", "1", "10", "2,5")
+            Assert.Equal("0/7,5/0 2,5/-2,5/18,75 10/0/0", Table())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
     Public Sub SolveWarnsOnMissingDataAndAsksAgainForADistanceOutsideTheBeam()
         Solve("", "2")
         Solve("10", "")
-        Assert.Equal({"Προσοχή", "Προσοχή"}, Titles)
+        Solve("-10", "1")
+        Assert.Equal({"Προσοχή", "Προσοχή", "Προσοχή"}, Titles)
         Titles.Clear()
         Solve("10", "1", "10", "-1", "10", "11", "10", "4")
         Assert.Equal(3, Titles.Where(Function(t) t = LoadTitle).Count())
