@@ -126,17 +126,12 @@ Public Class frmmain
             .Plot.UniformAxis = False
         End With
 
-        Dim marray(nofloads + 5, 2)
-        ' Chart rows start at 1, so row i holds point i-1.
-        For i = 1 To nofloads + 2
-            marray(i, 1) = x(i - 1)
-            marray(i, 2) = -1 * M(i - 1)
-        Next
         AxMSChart1.ColumnCount = 2
         AxMSChart1.RowCount = nofloads + 2
+        ' Chart rows start at 1, so row i holds point i-1.
         For i = 1 To nofloads + 2
-            AxMSChart1.DataGrid.SetData(i, 1, marray(i, 1), False)
-            AxMSChart1.DataGrid.SetData(i, 2, marray(i, 2), False)
+            AxMSChart1.DataGrid.SetData(i, 1, x(i - 1), False)
+            AxMSChart1.DataGrid.SetData(i, 2, -1 * M(i - 1), False)
         Next
         AxMSChart1.Visible = True
         Me.Width = 759
@@ -165,7 +160,6 @@ Public Class frmmain
             .Plot.UniformAxis = False
         End With
 
-        Dim varray(2 * nofloads + 5, 2)
         Dim xx(2 * nofloads + 5), vv(2 * nofloads + 5)
         xx(0) = x(0)
         vv(0) = V(0)
@@ -177,15 +171,11 @@ Public Class frmmain
             xx(2 * i) = x(i)
             vv(2 * i) = V(i)
         Next
-        For i = 1 To 2 * nofloads + 3
-            varray(i, 1) = xx(i - 1)
-            varray(i, 2) = vv(i - 1)
-        Next
         AxMSChart1.ColumnCount = 2
         AxMSChart1.RowCount = 2 * nofloads + 3
         For i = 1 To 2 * nofloads + 3
-            AxMSChart1.DataGrid.SetData(i, 1, varray(i, 1), False)
-            AxMSChart1.DataGrid.SetData(i, 2, varray(i, 2), False)
+            AxMSChart1.DataGrid.SetData(i, 1, xx(i - 1), False)
+            AxMSChart1.DataGrid.SetData(i, 2, vv(i - 1), False)
         Next
         AxMSChart1.Visible = True
         Me.Width = 759
